@@ -24,10 +24,11 @@ Public Module Module_Form_Status
         End Select
         If pom_Kolor <> Color.Black Then _Opis = Mid(_Opis, 3)
 
-        RTB_Status.SelectionStart = RTB_Status.TextLength
+        Dim pom_Start As Integer = RTB_Status.TextLength
+        RTB_Status.AppendText(_Opis & vbNewLine)
+        RTB_Status.Select(pom_Start, _Opis.Length)
         RTB_Status.SelectionColor = pom_Kolor
         RTB_Status.SelectionFont = New Font(RTB_Status.Font, If(_Pogrubienie, FontStyle.Bold, FontStyle.Regular))
-        RTB_Status.AppendText(_Opis & vbNewLine)
 
         If _Ukryj Then
             Form_Status.Hide()

@@ -102,6 +102,12 @@ Partial Class Form1
         Me.DGV_Podmioty_PodTyp = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DGV_Podmioty_Podmiot = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DGV_Podmioty_PodmiotKod = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Button_Wczytaj = New System.Windows.Forms.Button()
+        Me.CheckBox1 = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_Importuj_Dokument_RK = New System.Windows.Forms.CheckBox()
+        Me.ComboBox_Rejestr = New System.Windows.Forms.ComboBox()
+        Me.ComboBox_Raport = New System.Windows.Forms.ComboBox()
+        Me.Button_Zapisz = New System.Windows.Forms.Button()
         CType(Me.DGV_Podmioty, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DGV_Delegacje, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DGV_ZaliczkiDoRozliczenia, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -873,12 +879,79 @@ Partial Class Form1
         Me.DGV_Podmioty_PodmiotKod.ReadOnly = True
         Me.DGV_Podmioty_PodmiotKod.Width = 5
         '
+        'Button_Wczytaj
+        '
+        Me.Button_Wczytaj.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.Button_Wczytaj.Location = New System.Drawing.Point(12, 521)
+        Me.Button_Wczytaj.Name = "Button_Wczytaj"
+        Me.Button_Wczytaj.Size = New System.Drawing.Size(150, 23)
+        Me.Button_Wczytaj.TabIndex = 102
+        Me.Button_Wczytaj.Text = "Wczytaj plik KB TXT"
+        Me.Button_Wczytaj.UseVisualStyleBackColor = True
+        '
+        'CheckBox1
+        '
+        Me.CheckBox1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.CheckBox1.AutoSize = True
+        Me.CheckBox1.Location = New System.Drawing.Point(170, 525)
+        Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Size = New System.Drawing.Size(79, 17)
+        Me.CheckBox1.TabIndex = 103
+        Me.CheckBox1.Text = "Cały folder"
+        Me.CheckBox1.UseVisualStyleBackColor = True
+        '
+        'CheckBox_Importuj_Dokument_RK
+        '
+        Me.CheckBox_Importuj_Dokument_RK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.CheckBox_Importuj_Dokument_RK.AutoSize = True
+        Me.CheckBox_Importuj_Dokument_RK.Location = New System.Drawing.Point(262, 525)
+        Me.CheckBox_Importuj_Dokument_RK.Name = "CheckBox_Importuj_Dokument_RK"
+        Me.CheckBox_Importuj_Dokument_RK.Size = New System.Drawing.Size(140, 17)
+        Me.CheckBox_Importuj_Dokument_RK.TabIndex = 104
+        Me.CheckBox_Importuj_Dokument_RK.Text = "Importuj dokumenty RK"
+        Me.CheckBox_Importuj_Dokument_RK.UseVisualStyleBackColor = True
+        '
+        'ComboBox_Rejestr
+        '
+        Me.ComboBox_Rejestr.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.ComboBox_Rejestr.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox_Rejestr.Location = New System.Drawing.Point(420, 522)
+        Me.ComboBox_Rejestr.Name = "ComboBox_Rejestr"
+        Me.ComboBox_Rejestr.Size = New System.Drawing.Size(220, 21)
+        Me.ComboBox_Rejestr.TabIndex = 105
+        '
+        'ComboBox_Raport
+        '
+        Me.ComboBox_Raport.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.ComboBox_Raport.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox_Raport.Location = New System.Drawing.Point(648, 522)
+        Me.ComboBox_Raport.Name = "ComboBox_Raport"
+        Me.ComboBox_Raport.Size = New System.Drawing.Size(140, 21)
+        Me.ComboBox_Raport.TabIndex = 106
+        '
+        'Button_Zapisz
+        '
+        Me.Button_Zapisz.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.Button_Zapisz.Enabled = False
+        Me.Button_Zapisz.Location = New System.Drawing.Point(796, 521)
+        Me.Button_Zapisz.Name = "Button_Zapisz"
+        Me.Button_Zapisz.Size = New System.Drawing.Size(145, 23)
+        Me.Button_Zapisz.TabIndex = 107
+        Me.Button_Zapisz.Text = "Rozpocznij import"
+        Me.Button_Zapisz.UseVisualStyleBackColor = True
+        '
         'Form1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(953, 554)
+        Me.ClientSize = New System.Drawing.Size(953, 584)
         Me.Controls.Add(Me.SplitContainer1)
+        Me.Controls.Add(Me.Button_Wczytaj)
+        Me.Controls.Add(Me.CheckBox1)
+        Me.Controls.Add(Me.CheckBox_Importuj_Dokument_RK)
+        Me.Controls.Add(Me.ComboBox_Rejestr)
+        Me.Controls.Add(Me.ComboBox_Raport)
+        Me.Controls.Add(Me.Button_Zapisz)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.Name = "Form1"
@@ -909,6 +982,7 @@ Partial Class Form1
         Me.Panel2.ResumeLayout(False)
         Me.Panel2.PerformLayout()
         Me.ResumeLayout(False)
+        Me.PerformLayout()
 
     End Sub
     Public WithEvents Button_DodajZaliczke As System.Windows.Forms.Button
@@ -958,5 +1032,11 @@ Partial Class Form1
     Friend WithEvents DGV_Podmioty_PodTyp As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGV_Podmioty_Podmiot As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGV_Podmioty_PodmiotKod As System.Windows.Forms.DataGridViewTextBoxColumn
+    Public WithEvents Button_Wczytaj As System.Windows.Forms.Button
+    Public WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Public WithEvents CheckBox_Importuj_Dokument_RK As System.Windows.Forms.CheckBox
+    Public WithEvents ComboBox_Rejestr As System.Windows.Forms.ComboBox
+    Public WithEvents ComboBox_Raport As System.Windows.Forms.ComboBox
+    Public WithEvents Button_Zapisz As System.Windows.Forms.Button
 
 End Class

@@ -27,6 +27,23 @@ Public Class Form1
         TSL_Status.Visible = True
         TSL_Status.Text = ""
         Odswiez_Prac()
+        ComboBox_Rejestr.DisplayMember = "Nazwa"
+        ComboBox_Rejestr.ValueMember = "BRa_BRaID"
+        ComboBox_Rejestr.DataSource = Module_JK_Tabele.Tabela_Select("BRa_BRaID, '[' + BRa_Akronim + '] ' + BRa_Nazwa as Nazwa", "CDN.BnkRachunki", "", "BRa_Akronim", False, 0)
+    End Sub
+
+    Private Sub ComboBox_Rejestr_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox_Rejestr.SelectedIndexChanged
+        ComboBox_Raport.DisplayMember = "BRp_NumerPelny"
+        ComboBox_Raport.ValueMember = "BRp_BRpID"
+        ComboBox_Raport.DataSource = Module_JK_Tabele.Tabela_Select("BRp_BRpID, BRp_NumerPelny", "CDN.BnkRaporty", "BRp_BRaID = @BRaID and BRp_Zamkniety = 0", "BRp_DataOtw desc", False, 0, New SqlClient.SqlParameter("@BRaID", If(ComboBox_Rejestr.SelectedValue, -1)))
+    End Sub
+
+    Private Sub Button_Wczytaj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Wczytaj.Click
+        Wczytaj_Plik_Symfonia_KB_TXT(Me)
+    End Sub
+
+    Private Sub Button_Zapisz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Zapisz.Click
+        OPT_Zapisz_ZapisyKB_Symfonia_KB_TXT(Me)
     End Sub
 
     Private Sub Button_Odswiez_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Odswiez.Click

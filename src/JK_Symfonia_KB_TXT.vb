@@ -12,7 +12,7 @@ Public Module JK_Symfonia_KB_TXT
         Dim _JK_Progres = New JK_Bibliotekax_4.JK_Progress
         JK_Bibliotekax_4.module_jk_progres.JK_Progres_Pokaz_Center_Form(_form, _JK_Progres)
 
-        Dim Podmioty As New JK_Bibliotekax_4.JK_Struktury.Podmioty_Class
+        JK_Bibliotekax_4.JK_Struktury.Podmioty = New JK_Bibliotekax_4.JK_Struktury.Podmioty_Class
         Dim ZapisyKB As New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class
 
         _form.Button_Zapisz.Enabled = False
@@ -50,7 +50,7 @@ Public Module JK_Symfonia_KB_TXT
         _form.Refresh()
 
         Dim pom_Pierwsza_Odslona As Boolean = False
-        ZapisyKB = New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class
+        JK_Bibliotekax_4.JK_Struktury.ZapisyKB = New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class
 
         For Each pom_Plik In pom_Pliki
             ' The file name is shown in the caption only in single-file mode.
