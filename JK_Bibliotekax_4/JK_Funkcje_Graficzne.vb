@@ -22,10 +22,11 @@ Public Module JK_Funkcje_Graficzne
         For Each pom_Kontrolka As Control In _Kontrolka.Controls
             If TypeOf pom_Kontrolka Is Button Then
                 Dim pom_Button As Button = pom_Kontrolka
+                Dim pom_Tlo As Color = pom_Button.BackColor, pom_Styl As Boolean = pom_Button.UseVisualStyleBackColor
                 AddHandler pom_Button.MouseEnter, Sub() pom_Button.BackColor = Color.LightSkyBlue
                 AddHandler pom_Button.MouseLeave, Sub()
-                                                      pom_Button.BackColor = SystemColors.Control
-                                                      pom_Button.UseVisualStyleBackColor = True
+                                                      pom_Button.BackColor = pom_Tlo
+                                                      pom_Button.UseVisualStyleBackColor = pom_Styl
                                                   End Sub
             End If
             JK_Dodaj_Handler_MouseEnter_Leave(pom_Kontrolka)

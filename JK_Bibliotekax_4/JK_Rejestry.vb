@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 ''' <summary>Ustawienia programu w rejestrze bieżącego użytkownika.</summary>
 Public Module JK_Rejestry
 

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>Połączenie z bazą firmy na SQL Server i wykonywanie poleceń na niej.</summary>
 Public Module Module_JK_Tabele
 

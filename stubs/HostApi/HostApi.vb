@@ -2,8 +2,6 @@
 ' session whose CreateObject gives the collections the program uses, and OP_KASBOLib.ZapisKB.
 ' Records are read from, and new cash/bank entries written to, the company database through
 ' System.Data.SqlClient (on this machine: the SQL Server stand-in in stubs/SqlServerStandIn).
-Imports System.Data.SqlClient
-Imports System.Runtime.InteropServices
 
 Namespace HostApi
 
@@ -71,16 +69,18 @@ Namespace HostApi
                 Dim data As Date = If(z.DataDok = Date.MinValue, Date.Today, z.DataDok)
                 If z.RaportKB("BRp_BRaID") <> z.Rachunek.ID Or z.RaportKB("BRp_Zamkniety") <> 0 Then Throw New InvalidOperationException("Raport jest zamknięty lub należy do innego rachunku.")
                 If data < z.RaportKB("BRp_DataOtw") Or data > z.RaportKB("BRp_DataZam") Then Throw New InvalidOperationException("Data zapisu spoza zakresu dat raportu.")
-                Dim numer As String = z.DefinicjaDokumentu("DDf_Symbol") & "/" & z.RaportKB.ID & "/" & Format(Date.Now, "HHmmssfff")
+                Dim numer As String = z.DefinicjaDokumentu("DDf_Symbol") & "/" & (Aplikacja.Wykonaj(Login.ConnectionString,
+                    "SELECT COUNT(*) FROM CDN.BnkZapisy WHERE Bzp_DDfId = @ddf AND Bzp_BRpID = @brp", Nothing,
+                    P("@ddf", z.DefinicjaDokumentu.ID), P("@brp", z.RaportKB.ID)).Rows(0)(0) + 1) & "/" & z.RaportKB("BRp_NumerPelny")
                 Aplikacja.Wykonaj(Login.ConnectionString,
                     "INSERT INTO CDN.BnkZapisy (Bzp_BRaID, Bzp_BRpID, Bzp_DDfId, Bzp_NumerPelny, Bzp_NumerObcy, BzP_PodmiotTyp, Bzp_PodmiotID, " &
                     "Bzp_Nazwa1, Bzp_Nazwa2, Bzp_Nazwa3, Bzp_KatID, Bzp_Opis, Bzp_DataDok, BZp_KwotaSys, BZp_KwotaRozSys, Bzp_WalutaDok, Bzp_Kwota, Bzp_Kierunek) " &
                     "VALUES (@bra, @brp, @ddf, @numer, @obcy, @typ, @pod, @n1, @n2, @n3, @kat, @opis, @data, @kwotasys, 0, 'PLN', @kwota, @kierunek)",
                     Sub(c) c.ExecuteNonQuery(),
                     P("@bra", z.Rachunek.ID), P("@brp", z.RaportKB.ID), P("@ddf", z.DefinicjaDokumentu.ID), P("@numer", numer), P("@obcy", z.NumerObcy),
-                    P("@typ", z.PodTypZrodla), P("@pod", If(z.Podmiot Is Nothing, Nothing, z.Podmiot.ID)),
+                    P("@typ", z.PodTypZrodla), P("@pod", If(z.Podmiot Is Nothing, Nothing, CObj(z.Podmiot.ID))),
                     P("@n1", If(z.Nazwa1, If(z.Podmiot Is Nothing, Nothing, z.Podmiot("Knt_Nazwa1")))), P("@n2", z.Nazwa2), P("@n3", z.Nazwa3),
-                    P("@kat", If(z.Kategoria Is Nothing, Nothing, z.Kategoria.ID)), P("@opis", z.Opis), P("@data", data),
+                    P("@kat", If(z.Kategoria Is Nothing, Nothing, CObj(z.Kategoria.ID))), P("@opis", z.Opis), P("@data", data),
                     P("@kwotasys", z.KwotaSys), P("@kwota", z.Kwota), P("@kierunek", z.Kierunek))
                 z.NumerPelny = numer
                 Nowe.Remove(z)

@@ -5,12 +5,6 @@
 ' (Tsql.vb) and runs it on an in-memory SQLite database built at start from schema.sql. The
 ' stored procedures the program calls are the stand-in's own (Procedury.vb).
 ' Usage: mono SqlServerStandIn.exe [port] [schema.sql]
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Numerics
-Imports System.Text
-Imports Mono.Data.Sqlite
 
 Module Program
 

@@ -1,5 +1,4 @@
 ' Part of the SQL Server stand-in: turns the T-SQL the program sends into SQLite.
-Imports System.Text
 
 ''' <summary>One statement of a batch: SQLite text, or a stored procedure with its arguments.</summary>
 Public Class Polecenie

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports JK_Bibliotekax_4.JK_Struktury
-
 Public Class ImportKBTests
 
     Private Shared Function Blok(naglowek As String, ParamArray pola() As String) As String
@@ -68,6 +65,14 @@ Public Class ImportKBTests
         End Using
     End Sub
 
+    <Fact> Sub Wczytanie_AnulowanieOkna_NicNieWczytuje()
+        Using f = Otworz()
+            ZOknami(Sub() f.Button_Wczytaj.PerformClick())
+            Assert.Empty(ZapisyKB.ZapisyKB)
+            Assert.False(f.Button_Zapisz.Enabled)
+        End Using
+    End Sub
+
     <Fact> Sub Wczytanie_CalegoFolderu_IOstrzezenieOWersji()
         Dim k = Unikalny()
         Dim pierwszy = Plik(Info("224") & Kontrahent("1", "A" & k, "A", "1") & Dok("KP A/" & k, "KP", "2026-12-01", "1", "10.00"))
@@ -129,6 +134,23 @@ Public Class ImportKBTests
             f.Button_Zapisz.PerformClick()
             Assert.Equal(10, Zapisane(k).Rows.Count)
         End Using
+    End Sub
+
+    <Fact> Sub Zapis_NieudaneLogowanie_KomunikatINicNieZapisuje()
+        Dim k = Unikalny()
+        JK_Rejestry.Rejestr_Zapisz("Operator", "NIKT", False)
+        Try
+            Using f = Otworz()
+                Wczytaj(f, Plik(Standardowy(k)))
+                WybierzRaport(f, k)
+                Dim okna = ZOknami(Sub() f.Button_Zapisz.PerformClick())
+                Assert.Contains(okna, Function(o) o.Contains("Nie można zalogować") And o.Contains("Nieprawidłowy operator"))
+                Assert.Equal(0, Zapisane(k).Rows.Count)
+                Assert.True(f.Button_Zapisz.Enabled)
+            End Using
+        Finally
+            JK_Rejestry.Rejestr_Zapisz("Operator", "ADMIN", False)
+        End Try
     End Sub
 
     <Fact> Sub Zapis_RaportuNieMa_NicNieZapisuje()

@@ -11,6 +11,11 @@ Public Class StartTests
             Assert.DoesNotContain("Test Zamkniety" & kod, nazwy)
             Assert.Contains("Jan Kowalski", nazwy)
             Assert.True(f.SS_Dolny.Visible)
+            Dim tlo = f.Button_Odswiez.BackColor
+            GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Button_Odswiez, {EventArgs.Empty})
+            Assert.NotEqual(tlo, f.Button_Odswiez.BackColor)
+            GetType(Control).GetMethod("OnMouseLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Button_Odswiez, {EventArgs.Empty})
+            Assert.Equal(tlo, f.Button_Odswiez.BackColor)
             Dim znacznik = JK_Rejestry.Rejestr_Odczytaj_DopiszJakNieMa("Parametry2", "")
             Assert.NotEqual("", znacznik)
             Assert.DoesNotContain(Now.Year.ToString, znacznik)
