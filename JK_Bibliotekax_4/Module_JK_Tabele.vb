@@ -67,7 +67,6 @@ Public Module Module_JK_Tabele
                 If _Parametry IsNot Nothing Then pom_Polecenie.Parameters.AddRange(_Parametry)
                 pom_Polaczenie.Open()
                 _Akcja(pom_Polecenie)
-                pom_Polecenie.Parameters.Clear()
             End Using
         Catch ex As Exception
             Console.Error.WriteLine(ex.Message)

@@ -99,8 +99,7 @@ Public Class DelegacjeTests
         Dane(k)
         Dim kw1 = Sql("SELECT Bzp_BzpId FROM CDN.BnkZapisy WHERE Bzp_NumerPelny = 'KW1/" & k & "'").Rows(0)(0)
         Dim kp2 = Sql("SELECT Bzp_BzpId FROM CDN.BnkZapisy WHERE Bzp_NumerPelny = 'KP2/" & k & "'").Rows(0)(0)
-        Module_JK_Licencja._Czy_Wersja_Demo = False
-        Try
+        BezDemo(Sub()
             Using f = Wybrana(k)
                 Zaznacz(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka", "KW1/" & k)
                 Wybierz(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka", "KP2/" & k)
@@ -112,9 +111,7 @@ Public Class DelegacjeTests
                 Assert.Equal("KP2/" & k & ":" & kp2 & ":0", Przypiete(k).Last)
                 Assert.Equal(40D, CDec(Sql("SELECT Dlz_KwotaSys FROM CDN.DlgZaliczki WHERE Dlz_Dokument = 'KP2/" & k & "'").Rows(0)(0)))
             End Using
-        Finally
-            Module_JK_Licencja._Czy_Wersja_Demo = True
-        End Try
+        End Sub)
     End Sub
 
     <Fact> Sub Odepnij_ZaznaczoneAlboWybrana()
@@ -122,8 +119,7 @@ Public Class DelegacjeTests
         Dane(k)
         Sql("INSERT INTO CDN.DlgZaliczki (DLZ_DLEId, Dlz_Dokument, Dlz_Data, Dlz_KwotaSys, Dlz_Waluta, Dlz_KwotaWal) " &
             "SELECT DLZ_DLEId, 'ZAL2/" & k & "', '2026-11-06', 20, 'PLN', 20 FROM CDN.DlgZaliczki WHERE Dlz_Dokument = 'ZAL/" & k & "'")
-        Module_JK_Licencja._Czy_Wersja_Demo = False
-        Try
+        BezDemo(Sub()
             Using f = Wybrana(k)
                 Zaznacz(f.DGV_Zaliczki, "DGV_Zaliczki_Zaliczka", "ZAL2/" & k)
                 Wybierz(f.DGV_Zaliczki, "DGV_Zaliczki_Zaliczka", "ZAL/" & k)
@@ -134,9 +130,7 @@ Public Class DelegacjeTests
                 Assert.Empty(Przypiete(k))
                 Assert.Equal(0, f.DGV_Zaliczki.Rows.Count)
             End Using
-        Finally
-            Module_JK_Licencja._Czy_Wersja_Demo = True
-        End Try
+        End Sub)
     End Sub
 
     <Fact> Sub WersjaDemo_PrzypnijIOdepnijPokazujaKomunikatINicNieZmieniaja()

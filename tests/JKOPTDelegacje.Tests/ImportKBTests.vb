@@ -105,12 +105,7 @@ Public Class ImportKBTests
         Using f = Otworz()
             Wczytaj(f, Plik(Standardowy(k)))
             Dim raport = WybierzRaport(f, k)
-            Module_JK_Licencja._Czy_Wersja_Demo = False
-            Try
-                f.Button_Zapisz.PerformClick()
-            Finally
-                Module_JK_Licencja._Czy_Wersja_Demo = True
-            End Try
+            BezDemo(Sub() f.Button_Zapisz.PerformClick())
             Dim t = Zapisane(k)
             Assert.Equal(2, t.Rows.Count)
             Assert.Equal({"KP 1/" & k, "1", raport.ToString, "KP", "2", "Alfa Sp. z o.o.", "123,45", "03.12.2026 00:00:00", "1"},

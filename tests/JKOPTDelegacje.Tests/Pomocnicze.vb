@@ -71,6 +71,16 @@ Public Module Pomocnicze
                End Sub
     End Function
 
+    ''' <summary>Runs the action as the licensed version; the program itself stays DEMO.</summary>
+    Public Sub BezDemo(akcja As Action)
+        Module_JK_Licencja._Czy_Wersja_Demo = False
+        Try
+            akcja()
+        Finally
+            Module_JK_Licencja._Czy_Wersja_Demo = True
+        End Try
+    End Sub
+
     Public Function Otworz() As JK_OPT_Delegacje.Form1
         Dim f As New JK_OPT_Delegacje.Form1
         f.Show()
