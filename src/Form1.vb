@@ -176,13 +176,13 @@ Public Class Form1
         For Each red As DataGridViewRow In DGV_ZaliczkiDoRozliczenia.Rows
 
             If red.Cells("DGV_ZaliczkiDoRozliczenia_Check").Value = True Then
-                _zaliczki = _zaliczki & ", " & red.Cells("DGV_ZaliczkiDoRozliczenia_ID").Value & "^" & red.Cells("DGV_ZaliczkiDoRozliczenia_Kwota").Value.ToString.Replace(",", ".") & "^" & _
+                _zaliczki = _zaliczki & vbNullChar & red.Cells("DGV_ZaliczkiDoRozliczenia_ID").Value & "^" & red.Cells("DGV_ZaliczkiDoRozliczenia_Kwota").Value.ToString.Replace(",", ".") & "^" & _
                 red.Cells("DGV_ZaliczkiDoRozliczenia_Zaliczka").Value & "^" & red.Cells("DGV_ZaliczkiDoRozliczenia_Waluta").Value & "^" & (red.Cells("DGV_ZaliczkiDoRozliczenia_KwotaWal").Value.ToString.Replace(",", "."))
             End If
 
         Next
         If _zaliczki.Trim <> "-9999" Then
-            DodajZaliczke(_zaliczki.Replace("-9999,", ""))
+            DodajZaliczke(_zaliczki.Replace("-9999" & vbNullChar, ""))
         Else
             If DGV_ZaliczkiDoRozliczenia.SelectedRows.Count > 0 Then
                 DodajZaliczke((DGV_ZaliczkiDoRozliczenia.SelectedRows(0).Cells("DGV_ZaliczkiDoRozliczenia_ID").Value & "^" & DGV_ZaliczkiDoRozliczenia.SelectedRows(0).Cells("DGV_ZaliczkiDoRozliczenia_Kwota").Value.ToString.Replace(",", ".") & "^" & DGV_ZaliczkiDoRozliczenia.SelectedRows(0).Cells("DGV_ZaliczkiDoRozliczenia_Zaliczka").Value & "^" & DGV_ZaliczkiDoRozliczenia.SelectedRows(0).Cells("DGV_ZaliczkiDoRozliczenia_Waluta").Value & "^" & DGV_ZaliczkiDoRozliczenia.SelectedRows(0).Cells("DGV_ZaliczkiDoRozliczenia_KwotaWal").Value.ToString.Replace(",", ".")))
@@ -216,7 +216,7 @@ Public Class Form1
     Private Sub RadioButton_Pracownika_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton_Pracownika.CheckedChanged
         If _load Then Exit Sub
         If DGV_Delegacje.SelectedRows.Count > 0 Then
-            Dim _where As String = " Bzp_DDfId in (4,5) "
+            Dim _where As String = " Bzp_DDfId in (4,5) and BZp_KwotaRozSys <> BZp_KwotaSys "
             If RadioButton_Pracownika.Checked Then
                 _where = _where & " and  BzP_PodmiotTyp = " & DGV_Podmioty.SelectedRows(0).Cells("DGV_Podmioty_PodTyp").Value & " and Bzp_PodmiotID = " & DGV_Podmioty.SelectedRows(0).Cells("DGV_Podmioty_ID").Value
             End If
@@ -265,7 +265,7 @@ Public Class Form1
         _query1 = _query1 & " '' --@Opis    nvarchar(255) " & vbNewLine
         Dim Tabela_temp As DataTable = Module_JK_Tabele.Tabela_WykonajPolecenie_ExecuteReader(_query1, False, 0)
         If Tabela_temp.Rows.Count > 0 Then
-            For Each doc As String In _Par.Split(",")
+            For Each doc As String In _Par.Split(vbNullChar)
                 Dim _zaliczka() As String = doc.Split("^")
 
                 Dim _query As String = " exec [CDN].[epDelegacjeZaliczki_Add] " & vbNewLine
@@ -307,7 +307,7 @@ Public Class Form1
         End If
 
         If DGV_Delegacje.SelectedRows.Count > 0 Then
-            Dim _where As String = " Bzp_DDfId in (4,5) "
+            Dim _where As String = " Bzp_DDfId in (4,5) and BZp_KwotaRozSys <> BZp_KwotaSys "
             If RadioButton_Pracownika.Checked Then
                 _where = _where & " and  BzP_PodmiotTyp = " & DGV_Podmioty.SelectedRows(0).Cells("DGV_Podmioty_PodTyp").Value & " and Bzp_PodmiotID = " & DGV_Podmioty.SelectedRows(0).Cells("DGV_Podmioty_ID").Value
             End If

@@ -37,8 +37,7 @@ Public Module JK_Symfonia_KB_TXT
             End If
         Else
             pom_OFD_sciezka.SelectedPath = pom_Sciezka
-            pom_OFD_sciezka.ShowDialog()
-            If pom_OFD_sciezka.SelectedPath.Trim <> "" Then
+            If pom_OFD_sciezka.ShowDialog() = DialogResult.OK AndAlso pom_OFD_sciezka.SelectedPath.Trim <> "" Then
                 JK_Bibliotekax_4.JK_Rejestry.Rejestr_Zapisz("Ostatnio użyta ścieżka", pom_OFD_sciezka.SelectedPath.Trim, False)
                 ' Only the top folder is searched. The "*.txt" pattern also matches longer
                 ' extensions that begin with txt.
@@ -86,7 +85,7 @@ Public Module JK_Symfonia_KB_TXT
 
                             My.Application.DoEvents()
                             ' Near the end of the file this index can go past the last piece. The
-                            ' resulting exception is caught below and stops parsing of that file.
+                            ' resulting exception is caught below, shown, and stops parsing of that file.
                             pom_Dodaj_Zapis_Kontrahent += pom_Znaki(i).Replace(Chr(10), "") & vbCrLf
                             i += 1
 
@@ -117,7 +116,10 @@ Public Module JK_Symfonia_KB_TXT
 
                     End While
                 Catch ex As Exception
-                    JK_Bibliotekax_4.Module_JK_Funkcje.oo()
+                    ' A block that can't be read stops this file: the error is shown below and
+                    ' this file does not enable saving.
+                    nowStreamReader.Close()
+                    Throw
                 End Try
                 nowStreamReader.Close()
                 ' Saving is enabled as soon as one file has been read through.
@@ -141,6 +143,7 @@ Public Module JK_Symfonia_KB_TXT
 
             JK_Bibliotekax_4.module_jk_progres.JK_Progres_Ukryj(_JK_Progres)
         Next
+        JK_Bibliotekax_4.module_jk_progres.JK_Progres_Ukryj(_JK_Progres)
 
     End Sub
 
@@ -234,13 +237,13 @@ Public Module JK_Symfonia_KB_TXT
                             JK_Bibliotekax_4.Module_Form_Status.Form_Status_Dodaj_Opis("#ZDodano zapis KB (" & pom_OPT_ZapisKB.NumerObcy & ") na kwotę: " & pom_ZapisKB.KwotaSys, False, "", False, False)
 
                         Catch ex As Exception
-                            ' Errors after the account and report are set skip this entry without
-                            ' a status line, and Save is not reached.
-                            JK_Bibliotekax_4.Module_JK_Funkcje.oo()
+                            ' Errors after the account and report are set skip this entry, Save is
+                            ' not reached, and the error goes to the status lines below.
+                            Throw
                         End Try
 
                     Catch ex As Exception
-                        Dim pom_KF As Object = 0
+                        Throw
 
                     End Try
                 Catch ex As Exception
@@ -257,10 +260,10 @@ Public Module JK_Symfonia_KB_TXT
 
                 End Try
             Next
-            ' Logout happens once, after all entries are processed.
-            JK_Bibliotekax_4.JK_Module_Optima.Wylogowanie(Nothing, False)
             My.Application.DoEvents()
         End If
+        ' Logout happens once, after all entries are processed, also when there were none.
+        JK_Bibliotekax_4.JK_Module_Optima.Wylogowanie(Nothing, False)
         Form1.TSL_Status.Text = ""
 
     End Sub
@@ -274,8 +277,8 @@ Public Module JK_Symfonia_KB_TXT
     Private Function Symfonia_KB_TXT_rozpoznaj_Dane1(ByRef _Tekst1 As String, _szukane As String) As String
         Dim pom_wynik As String = ""
         Try
-            ' Text with no tab at all yields an empty string and is left unchanged.
-            If InStr(_Tekst1, vbTab) > 0 Then
+            ' Text without the tab-prefixed key yields an empty string and is left unchanged.
+            If InStr(_Tekst1, vbTab & _szukane) > 0 Then
                 _Tekst1 = Mid(_Tekst1, InStr(_Tekst1, vbTab & _szukane) + CStr(vbTab & _szukane).Length)
                 pom_wynik = Mid(_Tekst1, 1, InStr(_Tekst1, vbCr)).Trim
                 _Tekst1 = Mid(_Tekst1, InStr(_Tekst1, vbCr))
@@ -325,11 +328,11 @@ Public Module JK_Symfonia_KB_TXT
         pom_ZapisyKB.DataDok = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "data =").Replace(" ", "")
         pom_ZapisyKB.Termin = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "termin =").Replace(" ", "")
         pom_ZapisyKB.Podmiot = JK_Bibliotekax_4.JK_Struktury.Podmioty.OddajPodmiot(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "khid ="))
-        ' CDbl follows the current culture, so the dot is swapped for a comma, e.g. "123.45"
-        ' becomes 123.45. The sign is dropped because direction comes from typdk.
-        pom_ZapisyKB.KwotaSys = Math.Abs(CDbl(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwota =").Replace(".", ",")))
+        ' The amount has a dot (or a comma) as the decimal separator whatever the culture, e.g.
+        ' "123.45" becomes 123.45. The sign is dropped because direction comes from typdk.
+        pom_ZapisyKB.KwotaSys = Math.Abs(Double.Parse(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwota =").Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
         pom_ZapisyKB.Waluta = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "waluta =")
-        pom_ZapisyKB.Kwota = Math.Abs(CDbl(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwotawal =").Replace(".", ",")))
+        pom_ZapisyKB.Kwota = Math.Abs(Double.Parse(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwotawal =").Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
         pom_ZapisyKB.FormaPlatnosci = JK_Bibliotekax_4.JK_Form_Mapowanie_Module.Oddaj_Mapowanie_Formy_Platnosci(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "rejestr_platnosci ="), "KASA", "Mapowanie form platności <Kasa^gotówka#Bank^przelew>", "Kasa^gotówka#Bank^przelew", False)
 
         JK_Bibliotekax_4.Module_JK_Funkcje.oo()
@@ -346,9 +349,10 @@ Public Module JK_Symfonia_KB_TXT
         pom_ZapisyKB.NumerObcy = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kod =")
         pom_ZapisyKB.Opis = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "opis =")
         pom_ZapisyKB.DataDok = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "data =").Replace(" ", "")
-        pom_ZapisyKB.Kwota = Math.Abs(CDbl(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwota =").Replace(".", ",")))
+        Dim pom_Kwota As Double = Double.Parse(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwota =").Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
+        pom_ZapisyKB.Kwota = Math.Abs(pom_Kwota)
         pom_ZapisyKB.KwotaSys = pom_ZapisyKB.Kwota
-        pom_ZapisyKB.Kierunek = IIf(pom_ZapisyKB.KwotaSys < 0, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Rozchod, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Przychod)
+        pom_ZapisyKB.Kierunek = IIf(pom_Kwota < 0, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Rozchod, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Przychod)
         pom_ZapisyKB.FormaPlatnosci = JK_Bibliotekax_4.JK_Form_Mapowanie_Module.Oddaj_Mapowanie_Formy_Platnosci("KASA", "KASA", "Mapowanie form platności <Kasa^gotówka#Bank^przelew>", "Kasa^gotówka#Bank^przelew", False)
         pom_ZapisyKB.Waluta = "PLN"
 

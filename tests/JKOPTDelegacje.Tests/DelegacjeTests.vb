@@ -71,7 +71,7 @@ Public Class DelegacjeTests
             Assert.Equal(50, numery.Count)
             Assert.True(numery.All(Function(n) n.StartsWith("N")))
             CType(Kontrolka(f, "RadioButton_Pracownika"), RadioButton).Checked = True
-            Assert.Equal({"KW3/" & k, "KP2/" & k, "KW1/" & k}, Kolumna(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka"))
+            Assert.Equal({"KP2/" & k, "KW1/" & k}, Kolumna(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka"))
         End Using
     End Sub
 
@@ -96,16 +96,18 @@ Public Class DelegacjeTests
 
     <Fact> Sub Przypnij_ZaznaczoneAlboWybrana()
         Dim k = Unikalny()
-        Dane(k)
+        Dim przecinek = NowyZapis(Dane(k), "KW5, zwrot/" & k, 5, 55, 0, "2026-11-06")
         Dim kw1 = Sql("SELECT Bzp_BzpId FROM CDN.BnkZapisy WHERE Bzp_NumerPelny = 'KW1/" & k & "'").Rows(0)(0)
         Dim kp2 = Sql("SELECT Bzp_BzpId FROM CDN.BnkZapisy WHERE Bzp_NumerPelny = 'KP2/" & k & "'").Rows(0)(0)
         BezDemo(Sub()
             Using f = Wybrana(k)
                 Zaznacz(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka", "KW1/" & k)
+                Zaznacz(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka", "KW5, zwrot/" & k)
                 Wybierz(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka", "KP2/" & k)
                 f.Button_DodajZaliczke.PerformClick()
-                Assert.Equal({"ZAL/" & k & "::1", "KW1/" & k & ":" & kw1 & ":0"}, Przypiete(k))
-                Assert.Equal({"ZAL/" & k, "KW1/" & k}, Kolumna(f.DGV_Zaliczki, "DGV_Zaliczki_Zaliczka"))
+                Assert.Equal({"ZAL/" & k & "::1", "KW1/" & k & ":" & kw1 & ":0", "KW5, zwrot/" & k & ":" & przecinek & ":0"}, Przypiete(k))
+                Assert.Equal({"ZAL/" & k, "KW1/" & k, "KW5, zwrot/" & k}, Kolumna(f.DGV_Zaliczki, "DGV_Zaliczki_Zaliczka"))
+                Assert.Equal({"KW1/" & k, "KP2/" & k, "KW5, zwrot/" & k}, Kolumna(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka"))
                 Wybierz(f.DGV_ZaliczkiDoRozliczenia, "DGV_ZaliczkiDoRozliczenia_Zaliczka", "KP2/" & k)
                 f.Button_DodajZaliczke.PerformClick()
                 Assert.Equal("KP2/" & k & ":" & kp2 & ":0", Przypiete(k).Last)

@@ -62,6 +62,20 @@ Public Class ImportKBTests
             Assert.Equal("Raport kasowy", dokument.Opis)
             Assert.Equal(99.99, dokument.KwotaSys)
             Assert.Equal(1, dokument.Podmiot.KntID)
+
+            ' A Kontrahent without some keys, a Dokument paying out, and a dot as the decimal separator.
+            Dim kultura = Threading.Thread.CurrentThread.CurrentCulture
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Try
+                Wczytaj(f, Plik(Blok("Kontrahent", "id =15", "kod =DELTA" & k, "nazwa =Delta", "dom =1", "kodpocz =00-950", "nip =1112223344") &
+                                Dok("KW 5/" & k, "KW", "2026-12-07", "15", "1234.5") & Blok("Dokument", "kod =RW " & k, "opis =Wypłata", "data =2026-12-06", "kwota =-15.50")))
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = kultura
+            End Try
+            zapisy = ZapisyKB.ZapisyKB
+            Assert.Equal({1234.5, 15.5}, zapisy.Select(Function(z) z.KwotaSys))
+            Assert.Equal(ZapisyKB_Class.ZapisKB._Kierunek.Rozchod, zapisy(1).Kierunek)
+            Assert.Equal({"", "", "00-950", "1112223344"}, {zapisy(0).Podmiot.Adres.Miasto, zapisy(0).Podmiot.Adres.NrLokalu, zapisy(0).Podmiot.Adres.KodPocztowy, zapisy(0).Podmiot.Nip})
         End Using
     End Sub
 
@@ -73,6 +87,15 @@ Public Class ImportKBTests
         End Using
     End Sub
 
+    <Fact> Sub Wczytanie_BlednaKwota_KomunikatIZapisWylaczony()
+        Dim k = Unikalny()
+        Using f = Otworz()
+            Dim okna = Wczytaj(f, Plik(Dok("KP 1/" & k, "KP", "2026-12-03", "12", "") & Dok("KP 2/" & k, "KP", "2026-12-03", "12", "1.00")))
+            Assert.Contains(okna, Function(o) o.StartsWith("JK_Komunikat"))
+            Assert.False(f.Button_Zapisz.Enabled)
+        End Using
+    End Sub
+
     <Fact> Sub Wczytanie_CalegoFolderu_IOstrzezenieOWersji()
         Dim k = Unikalny()
         Dim pierwszy = Plik(Info("224") & Kontrahent("1", "A" & k, "A", "1") & Dok("KP A/" & k, "KP", "2026-12-01", "1", "10.00"))
@@ -80,7 +103,9 @@ Public Class ImportKBTests
         JK_Rejestry.Rejestr_Zapisz("Ostatnio użyta ścieżka", Path.GetDirectoryName(pierwszy), False)
         Using f = Otworz()
             f.CheckBox1.Checked = True
-            Dim okna = ZOknami(Sub() f.Button_Wczytaj.PerformClick())
+            ZOknami(Sub() f.Button_Wczytaj.PerformClick())
+            Assert.Empty(ZapisyKB.ZapisyKB)
+            Dim okna = ZOknami(Sub() f.Button_Wczytaj.PerformClick(), Sub(d) Wszystkie(d).OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick())
             Assert.Contains(okna, Function(o) o.Contains("wersja programu: 224") And o.Contains("nie była testowana"))
             Assert.Equal({"KP A/" & k, "KW B/" & k}, ZapisyKB.ZapisyKB.Select(Function(z) z.NumerObcy).OrderBy(Function(n) n))
             Assert.True(f.Button_Zapisz.Enabled)
@@ -148,7 +173,11 @@ Public Class ImportKBTests
         End Try
     End Sub
 
-    <Fact> Sub Zapis_RaportuNieMa_NicNieZapisuje()
+    Private Shared Function Status() As String
+        Return If(Module_Form_Status.Form_Status Is Nothing, "", CType(Kontrolka(Module_Form_Status.Form_Status, "RTB_Status"), RichTextBox).Text)
+    End Function
+
+    <Fact> Sub Zapis_RaportuNieMaAlboDataSpozaRaportu_BladWOknieStanu()
         Dim k = Unikalny()
         Using f = Otworz()
             Wczytaj(f, Plik(Standardowy(k)))
@@ -156,6 +185,15 @@ Public Class ImportKBTests
             Sql("DELETE FROM CDN.BnkRaporty WHERE BRp_BRpID = " & raport)
             f.Button_Zapisz.PerformClick()
             Assert.Equal(0, Zapisane(k).Rows.Count)
+            Assert.Contains("Błąd generowania zapisu!", Status())
+            Assert.Contains("BRp_BRpID = " & raport & " ", Status())
+
+            Wczytaj(f, Plik(Dok("KP 3/" & k, "KP", "2027-01-05", "12", "5.00")))
+            WybierzRaport(f, k & "B")
+            Dim przed = Status().Length
+            f.Button_Zapisz.PerformClick()
+            Assert.Equal(0, Zapisane(k).Rows.Count)
+            Assert.Contains("Data zapisu spoza zakresu dat raportu", Status().Substring(przed))
         End Using
     End Sub
 
