@@ -180,20 +180,19 @@ Public Class ImportKBTests
     <Fact> Sub Zapis_RaportuNieMaAlboDataSpozaRaportu_BladWOknieStanu()
         Dim k = Unikalny()
         Using f = Otworz()
-            Wczytaj(f, Plik(Standardowy(k)))
             Dim raport = WybierzRaport(f, k)
-            Sql("DELETE FROM CDN.BnkRaporty WHERE BRp_BRpID = " & raport)
-            f.Button_Zapisz.PerformClick()
-            Assert.Equal(0, Zapisane(k).Rows.Count)
-            Assert.Contains("Błąd generowania zapisu!", Status())
-            Assert.Contains("BRp_BRpID = " & raport & " ", Status())
-
             Wczytaj(f, Plik(Dok("KP 3/" & k, "KP", "2027-01-05", "12", "5.00")))
-            WybierzRaport(f, k & "B")
             Dim przed = Status().Length
             f.Button_Zapisz.PerformClick()
             Assert.Equal(0, Zapisane(k).Rows.Count)
             Assert.Contains("Data zapisu spoza zakresu dat raportu", Status().Substring(przed))
+
+            Wczytaj(f, Plik(Standardowy(k)))
+            Sql("DELETE FROM CDN.BnkRaporty WHERE BRp_BRpID = " & raport)
+            f.Button_Zapisz.PerformClick()
+            Assert.Equal(0, Zapisane(k).Rows.Count)
+            Assert.Contains("Błąd generowania zapisu!", Status().Substring(przed))
+            Assert.Contains("BRp_BRpID = " & raport & " ", Status())
         End Using
     End Sub
 
