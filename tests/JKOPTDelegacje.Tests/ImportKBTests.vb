@@ -137,9 +137,8 @@ Public Class ImportKBTests
                          {t.Rows(0)(0), t.Rows(0)(1), t.Rows(0)(2), t.Rows(0)(3), t.Rows(0)(4), t.Rows(0)(5), t.Rows(0)(7), t.Rows(0)(8), t.Rows(0)(9)}.Select(Function(v) v.ToString))
             Assert.Equal({"KW 2/" & k, "KW", "1", New String("G"c, 50), "GGGGGGGGGG Handel", "250,10", "-1"},
                          {t.Rows(1)(0), t.Rows(1)(3), t.Rows(1)(4), t.Rows(1)(5), t.Rows(1)(6), t.Rows(1)(7), t.Rows(1)(9)}.Select(Function(v) v.ToString))
-            Dim status = CType(Kontrolka(Module_Form_Status.Form_Status, "RTB_Status"), RichTextBox).Text
-            Assert.Contains("Brak kontrahenta GAMMA" & k & ", użyję kontrahenta !NIEOKREŚLONY!", status)
-            Assert.Contains("Dodano zapis KB (KW 2/" & k & ") na kwotę: 250,1", status)
+            Assert.Contains("Brak kontrahenta GAMMA" & k & ", użyję kontrahenta !NIEOKREŚLONY!", Status())
+            Assert.Contains("Dodano zapis KB (KW 2/" & k & ") na kwotę: 250,1", Status())
             Assert.False(f.Button_Zapisz.Enabled)
         End Using
     End Sub
