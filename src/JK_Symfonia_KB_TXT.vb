@@ -186,7 +186,7 @@ Public Module JK_Symfonia_KB_TXT
 
                     Dim pom_OPT_ZapisyKB As Object = JK_OPT_Sesja.CreateObject("CDN.ZapisyKB")
 
-                    Dim pom_OPT_ZapisKB As OP_KASBOLib.ZapisKB = CType(pom_OPT_ZapisyKB.AddNew, OP_KASBOLib.ZapisKB)
+                    Dim pom_OPT_ZapisKB As OP_KASBOLib.ZapisKB = pom_OPT_ZapisyKB.AddNew
 
                     Dim pom_ZapisKB_Nmr = pom_OPT_ZapisKB.Numerator
                     Try
@@ -279,7 +279,7 @@ Public Module JK_Symfonia_KB_TXT
         Try
             ' Text without the tab-prefixed key yields an empty string and is left unchanged.
             If InStr(_Tekst1, vbTab & _szukane) > 0 Then
-                _Tekst1 = Mid(_Tekst1, InStr(_Tekst1, vbTab & _szukane) + CStr(vbTab & _szukane).Length)
+                _Tekst1 = Mid(_Tekst1, InStr(_Tekst1, vbTab & _szukane) + (vbTab & _szukane).Length)
                 pom_wynik = Mid(_Tekst1, 1, InStr(_Tekst1, vbCr)).Trim
                 _Tekst1 = Mid(_Tekst1, InStr(_Tekst1, vbCr))
             Else
