@@ -13,7 +13,6 @@ Public Module JK_Symfonia_KB_TXT
         JK_Bibliotekax_4.module_jk_progres.JK_Progres_Pokaz_Center_Form(_form, _JK_Progres)
 
         JK_Bibliotekax_4.JK_Struktury.Podmioty = New JK_Bibliotekax_4.JK_Struktury.Podmioty_Class
-        Dim ZapisyKB As New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class
 
         _form.Button_Zapisz.Enabled = False
         _form.Button_Zapisz.Text = "Rozpocznij import"
@@ -48,7 +47,6 @@ Public Module JK_Symfonia_KB_TXT
         ' Repaints the form after the dialog closes, before the long parse starts.
         _form.Refresh()
 
-        Dim pom_Pierwsza_Odslona As Boolean = False
         JK_Bibliotekax_4.JK_Struktury.ZapisyKB = New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class
 
         For Each pom_Plik In pom_Pliki
@@ -188,7 +186,6 @@ Public Module JK_Symfonia_KB_TXT
 
                     Dim pom_OPT_ZapisKB As OP_KASBOLib.ZapisKB = pom_OPT_ZapisyKB.AddNew
 
-                    Dim pom_ZapisKB_Nmr = pom_OPT_ZapisKB.Numerator
                     Try
                         pom_OPT_ZapisKB.Rachunek = JK_OPT_Sesja.CreateObject("CDN.Rachunki").Item(" Bra_Akronim = '" & Replace(_Bra_Akronim, "'", "''") & "' ")
                         pom_OPT_ZapisKB.RaportKB = JK_OPT_Sesja.CreateObject("cdn.RaportyKB").Item(" BRp_BRpID = " & _BRp_BRpID & " ")

@@ -82,7 +82,6 @@ Namespace HostApi
                     P("@n1", If(z.Nazwa1, If(z.Podmiot Is Nothing, Nothing, z.Podmiot("Knt_Nazwa1")))), P("@n2", z.Nazwa2), P("@n3", z.Nazwa3),
                     P("@kat", If(z.Kategoria Is Nothing, Nothing, CObj(z.Kategoria.ID))), P("@opis", z.Opis), P("@data", data),
                     P("@kwotasys", z.KwotaSys), P("@kwota", z.Kwota), P("@kierunek", z.Kierunek))
-                z.NumerPelny = numer
                 Nowe.Remove(z)
             Next
         End Sub
@@ -136,12 +135,5 @@ Namespace OP_KASBOLib
         Public PodTypZrodla, Kierunek As Integer
         Public DataDok As Date
         Public KwotaSys, Kwota As Decimal
-        Friend NumerPelny As String = ""
-        ''' <summary>The entry's full number, given when the session saves it.</summary>
-        Public ReadOnly Property Numerator As String
-            Get
-                Return NumerPelny
-            End Get
-        End Property
     End Class
 End Namespace
