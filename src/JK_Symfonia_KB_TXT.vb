@@ -68,38 +68,38 @@ Public Module JK_Symfonia_KB_TXT
                     ' The last piece, after the final CR, is never read as the start of a record.
                     While i < pom_Znaki.Length - 1
 
-                        Dim pom_Dodaj_Zapis_Kontrahent As String = ""
+                        Dim pom_Blok As String = ""
 
                         ' A line that does not start with a tab opens a record. The tab-indented
                         ' lines after it and the one line following them make up the block.
                         If Mid(pom_Znaki(i), 1, 1) <> vbTab Then
-                            pom_Dodaj_Zapis_Kontrahent += pom_Znaki(i).Replace(Chr(10), "") & vbCrLf
+                            pom_Blok += pom_Znaki(i).Replace(Chr(10), "") & vbCrLf
 
                             i += 1
                             While i <= pom_Znaki.Length - 1 And Mid(pom_Znaki(i).Replace(Chr(10), ""), 1, 1) = vbTab
-                                pom_Dodaj_Zapis_Kontrahent += pom_Znaki(i).Replace(Chr(10), "") & vbCrLf
+                                pom_Blok += pom_Znaki(i).Replace(Chr(10), "") & vbCrLf
                                 i += 1
                             End While
 
                             My.Application.DoEvents()
                             ' Near the end of the file this index can go past the last piece. The
                             ' resulting exception is caught below, shown, and stops parsing of that file.
-                            pom_Dodaj_Zapis_Kontrahent += pom_Znaki(i).Replace(Chr(10), "") & vbCrLf
+                            pom_Blok += pom_Znaki(i).Replace(Chr(10), "") & vbCrLf
                             i += 1
 
-                            If Mid(pom_Dodaj_Zapis_Kontrahent, 1, "Kontrahent{".Length) = "Kontrahent{" Then
-                                Symfonia_KB_TXT_rozpoznaj_Dane_Kontrahent(pom_Dodaj_Zapis_Kontrahent)
+                            If Mid(pom_Blok, 1, "Kontrahent{".Length) = "Kontrahent{" Then
+                                Symfonia_KB_TXT_rozpoznaj_Dane_Kontrahent(pom_Blok)
 
-                            ElseIf Mid(pom_Dodaj_Zapis_Kontrahent, 1, "Z oddziału. Dok. pieniężny{".Length) = "Z oddziału. Dok. pieniężny{" Then
-                                Symfonia_KB_TXT_rozpoznaj_Dane_Dok_Pieniezny(pom_Dodaj_Zapis_Kontrahent)
+                            ElseIf Mid(pom_Blok, 1, "Z oddziału. Dok. pieniężny{".Length) = "Z oddziału. Dok. pieniężny{" Then
+                                Symfonia_KB_TXT_rozpoznaj_Dane_Dok_Pieniezny(pom_Blok)
 
-                            ElseIf Mid(pom_Dodaj_Zapis_Kontrahent, 1, "Dokument{".Length) = "Dokument{" Then
+                            ElseIf Mid(pom_Blok, 1, "Dokument{".Length) = "Dokument{" Then
                                 ' Dokument blocks are imported only when
                                 ' CheckBox_Importuj_Dokument_RK is checked.
-                                If _form.CheckBox_Importuj_Dokument_RK.checked Then Symfonia_KB_TXT_rozpoznaj_Dane_Dokument(pom_Dodaj_Zapis_Kontrahent)
+                                If _form.CheckBox_Importuj_Dokument_RK.checked Then Symfonia_KB_TXT_rozpoznaj_Dane_Dokument(pom_Blok)
 
-                            ElseIf Mid(pom_Dodaj_Zapis_Kontrahent, 1, "INFO{".Length) = "INFO{" Then
-                                Symfonia_KB_TXT_rozpoznaj_Dane_INFO(pom_Dodaj_Zapis_Kontrahent, pom_Plik)
+                            ElseIf Mid(pom_Blok, 1, "INFO{".Length) = "INFO{" Then
+                                Symfonia_KB_TXT_rozpoznaj_Dane_INFO(pom_Blok, pom_Plik)
 
                             Else
                                 ' Blocks with any other header are ignored.
@@ -316,48 +316,48 @@ Public Module JK_Symfonia_KB_TXT
     End Sub
 
     Private Sub Symfonia_KB_TXT_rozpoznaj_Dane_Dok_Pieniezny(_Tekst As String)
-        Dim pom_ZapisyKB As New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB
+        Dim pom_ZapisKB As New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB
         Dim pom_Tekst1 As String = _Tekst
 
-        pom_ZapisyKB.NumerObcy = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kod =")
+        pom_ZapisKB.NumerObcy = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kod =")
         ' Any typdk other than KW is booked as income.
-        pom_ZapisyKB.Kierunek = IIf(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "typdk =").Trim.ToUpper = "KW", JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Rozchod, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Przychod)
-        pom_ZapisyKB.DataDok = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "data =").Replace(" ", "")
-        pom_ZapisyKB.Termin = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "termin =").Replace(" ", "")
-        pom_ZapisyKB.Podmiot = JK_Bibliotekax_4.JK_Struktury.Podmioty.OddajPodmiot(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "khid ="))
+        pom_ZapisKB.Kierunek = IIf(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "typdk =").Trim.ToUpper = "KW", JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Rozchod, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Przychod)
+        pom_ZapisKB.DataDok = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "data =").Replace(" ", "")
+        pom_ZapisKB.Termin = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "termin =").Replace(" ", "")
+        pom_ZapisKB.Podmiot = JK_Bibliotekax_4.JK_Struktury.Podmioty.OddajPodmiot(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "khid ="))
         ' The amount has a dot (or a comma) as the decimal separator whatever the culture, e.g.
         ' "123.45" becomes 123.45. The sign is dropped because direction comes from typdk.
-        pom_ZapisyKB.KwotaSys = Math.Abs(Double.Parse(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwota =").Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
-        pom_ZapisyKB.Waluta = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "waluta =")
-        pom_ZapisyKB.Kwota = Math.Abs(Double.Parse(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwotawal =").Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
-        pom_ZapisyKB.FormaPlatnosci = JK_Bibliotekax_4.JK_Form_Mapowanie_Module.Oddaj_Mapowanie_Formy_Platnosci(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "rejestr_platnosci ="), "KASA", "Mapowanie form platności <Kasa^gotówka#Bank^przelew>", "Kasa^gotówka#Bank^przelew", False)
+        pom_ZapisKB.KwotaSys = Math.Abs(Double.Parse(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwota =").Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
+        pom_ZapisKB.Waluta = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "waluta =")
+        pom_ZapisKB.Kwota = Math.Abs(Double.Parse(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwotawal =").Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
+        pom_ZapisKB.FormaPlatnosci = JK_Bibliotekax_4.JK_Form_Mapowanie_Module.Oddaj_Mapowanie_Formy_Platnosci(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "rejestr_platnosci ="), "KASA", "Mapowanie form platności <Kasa^gotówka#Bank^przelew>", "Kasa^gotówka#Bank^przelew", False)
 
         JK_Bibliotekax_4.Module_JK_Funkcje.oo()
 
-        JK_Bibliotekax_4.JK_Struktury.ZapisyKB.AddNew(pom_ZapisyKB)
+        JK_Bibliotekax_4.JK_Struktury.ZapisyKB.AddNew(pom_ZapisKB)
 
 
     End Sub
 
     Private Sub Symfonia_KB_TXT_rozpoznaj_Dane_Dokument(_Tekst As String)
-        Dim pom_ZapisyKB As New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB
+        Dim pom_ZapisKB As New JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB
         Dim pom_Tekst1 As String = _Tekst
 
-        pom_ZapisyKB.NumerObcy = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kod =")
-        pom_ZapisyKB.Opis = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "opis =")
-        pom_ZapisyKB.DataDok = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "data =").Replace(" ", "")
+        pom_ZapisKB.NumerObcy = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kod =")
+        pom_ZapisKB.Opis = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "opis =")
+        pom_ZapisKB.DataDok = Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "data =").Replace(" ", "")
         Dim pom_Kwota As Double = Double.Parse(Symfonia_KB_TXT_rozpoznaj_Dane1(pom_Tekst1, "kwota =").Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
-        pom_ZapisyKB.Kwota = Math.Abs(pom_Kwota)
-        pom_ZapisyKB.KwotaSys = pom_ZapisyKB.Kwota
-        pom_ZapisyKB.Kierunek = IIf(pom_Kwota < 0, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Rozchod, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Przychod)
-        pom_ZapisyKB.FormaPlatnosci = JK_Bibliotekax_4.JK_Form_Mapowanie_Module.Oddaj_Mapowanie_Formy_Platnosci("KASA", "KASA", "Mapowanie form platności <Kasa^gotówka#Bank^przelew>", "Kasa^gotówka#Bank^przelew", False)
-        pom_ZapisyKB.Waluta = "PLN"
+        pom_ZapisKB.Kwota = Math.Abs(pom_Kwota)
+        pom_ZapisKB.KwotaSys = pom_ZapisKB.Kwota
+        pom_ZapisKB.Kierunek = IIf(pom_Kwota < 0, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Rozchod, JK_Bibliotekax_4.JK_Struktury.ZapisyKB_Class.ZapisKB._Kierunek.Przychod)
+        pom_ZapisKB.FormaPlatnosci = JK_Bibliotekax_4.JK_Form_Mapowanie_Module.Oddaj_Mapowanie_Formy_Platnosci("KASA", "KASA", "Mapowanie form platności <Kasa^gotówka#Bank^przelew>", "Kasa^gotówka#Bank^przelew", False)
+        pom_ZapisKB.Waluta = "PLN"
 
         'nie ma w TXT danych o kontrahencie w przypadku dok. pieniężnych, ustawiam więc kontrahenta: Nieokreślony
-        pom_ZapisyKB.Podmiot.KntID = 1
+        pom_ZapisKB.Podmiot.KntID = 1
 
         'Ustawienie parametrów zapisu
-        JK_Bibliotekax_4.JK_Struktury.ZapisyKB.AddNew(pom_ZapisyKB)
+        JK_Bibliotekax_4.JK_Struktury.ZapisyKB.AddNew(pom_ZapisKB)
 
     End Sub
 
