@@ -324,7 +324,7 @@ Public Class Form1
     End Sub
 
     Private Sub TextBox_Szukaj_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox_Szukaj.KeyDown
-        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Enter Then Button_Odswiez.PerformClick()
+        If e.KeyCode = Keys.Enter Then Button_Odswiez.PerformClick()
     End Sub
 
     Private Sub Button_Szukaj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Szukaj.Click
